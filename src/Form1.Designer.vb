@@ -41,6 +41,7 @@ Partial Class Form1
         Me.KapatToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.BağlantılarToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AnaSayfaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PictureBox2 = New System.Windows.Forms.PictureBox()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
@@ -172,7 +173,7 @@ Partial Class Form1
         '
         'BağlantılarToolStripMenuItem
         '
-        Me.BağlantılarToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AnaSayfaToolStripMenuItem})
+        Me.BağlantılarToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AnaSayfaToolStripMenuItem, Me.AboutToolStripMenuItem})
         Me.BağlantılarToolStripMenuItem.Name = "BağlantılarToolStripMenuItem"
         Me.BağlantılarToolStripMenuItem.Size = New System.Drawing.Size(52, 20)
         Me.BağlantılarToolStripMenuItem.Text = "About"
@@ -182,6 +183,12 @@ Partial Class Form1
         Me.AnaSayfaToolStripMenuItem.Name = "AnaSayfaToolStripMenuItem"
         Me.AnaSayfaToolStripMenuItem.Size = New System.Drawing.Size(136, 22)
         Me.AnaSayfaToolStripMenuItem.Text = "Home Page"
+        '
+        'AboutToolStripMenuItem
+        '
+        Me.AboutToolStripMenuItem.Name = "AboutToolStripMenuItem"
+        Me.AboutToolStripMenuItem.Size = New System.Drawing.Size(136, 22)
+        Me.AboutToolStripMenuItem.Text = "About"
         '
         'PictureBox2
         '
@@ -263,6 +270,7 @@ Partial Class Form1
     Friend WithEvents KapatToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BağlantılarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AnaSayfaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
     Friend WithEvents Label4 As System.Windows.Forms.Label
 

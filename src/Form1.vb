@@ -225,6 +225,7 @@ Public Class Form1
 
         ' returns the size of this file in bytes.
         Dim fileSize As Long = webRes.ContentLength
+        webRes.Close()
 
         ' You may wish to display the size in megabytes.
         Dim displaySize As Long = System.Math.Round(fileSize / 1024 / 1024)

@@ -5,7 +5,8 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub ShowsBannerAndIconFromResources()
-        Using form As New Form1()
+        ' The program's main form is My.Forms' default instance, which OnCreateMainForm takes.
+        Using form = WindowsApplication1.My.MyProject.Forms.Form1
             form.Show()
             Application.DoEvents()
             Assert.Equal(New Size(318, 142), form.PictureBox1.BackgroundImage.Size)

@@ -58,14 +58,14 @@ Public Module VideoSite
         Dim m As Match
         If url.Host = "vk.com" Then
             m = Regex.Match(url.PathAndQuery, "^/video(-?\d+)_(\d+)$")
-            If m.Success AndAlso Directory.Exists(Path.Combine(folder, m.Groups(1).Value & "_" & m.Groups(2).Value)) Then
+            If m.Success AndAlso Directory.Exists(VideoFolder(folder, m)) Then
                 Dim player = "http://vk.com/video_ext.php?oid=" & m.Groups(1).Value & "&amp;id=" & m.Groups(2).Value &
                              "&amp;hash=" & Hash(m.Groups(1).Value, m.Groups(2).Value)
                 Return Encoding.UTF8.GetBytes("<html><body><iframe src=""" & player & """ width=""607"" height=""360""></iframe></body></html>")
             End If
             m = Regex.Match(url.PathAndQuery, "^/video_ext\.php\?oid=(-?\d+)&id=(\d+)&hash=(\w+)$")
             If m.Success AndAlso m.Groups(3).Value = Hash(m.Groups(1).Value, m.Groups(2).Value) Then
-                Dim video = Path.Combine(folder, m.Groups(1).Value & "_" & m.Groups(2).Value)
+                Dim video = VideoFolder(folder, m)
                 If Directory.Exists(video) Then
                     Dim thumbs = Directory.GetFiles(video, "thumb.*")
                     Dim thumb = If(thumbs.Length > 0, Path.GetFileName(thumbs(0)), "thumb.jpg")
@@ -77,10 +77,15 @@ Public Module VideoSite
             End If
         ElseIf url.GetLeftPart(UriPartial.Authority) & "/" = StorageHost Then
             m = Regex.Match(url.AbsolutePath, "^/u(-?\d+)/videos/(\d+)\.(\w+\.\w+)$")
-            Dim file = Path.Combine(folder, m.Groups(1).Value & "_" & m.Groups(2).Value, m.Groups(3).Value)
+            Dim file = Path.Combine(VideoFolder(folder, m), m.Groups(3).Value)
             If m.Success AndAlso IO.File.Exists(file) Then Return IO.File.ReadAllBytes(file)
         End If
         Return Nothing
+    End Function
+
+    ''' <summary>The folder of the video whose owner and id a route matched as its first two groups.</summary>
+    Private Function VideoFolder(folder As String, m As Match) As String
+        Return Path.Combine(folder, m.Groups(1).Value & "_" & m.Groups(2).Value)
     End Function
 
     ''' <summary>The player link's hash: the first 16 hex digits of the MD5 of "owner_id".</summary>

@@ -46,6 +46,7 @@ Public Class Form1
                 End If
 
                 Dim src As String = New WebClient().DownloadString(veryfull)
+                If src Is Nothing Then MsgBox(Err.Description, MsgBoxStyle.Critical)
                 ' linkgetir parses RichTextBox1, so the page source must be stored here before
                 ' the call.
                 RichTextBox1.Text = src
@@ -55,6 +56,7 @@ Public Class Form1
                 Exit Sub
             End If
             Dim src2 As String = New WebClient().DownloadString(TextBox1.Text)
+            If src2 Is Nothing Then MsgBox(Err.Description, MsgBoxStyle.Critical)
             RichTextBox1.Text = src2
 
 
@@ -75,6 +77,7 @@ Public Class Form1
                     End If
 
                     Dim src As String = New WebClient().DownloadString(veryfull)
+                    If src Is Nothing Then MsgBox(Err.Description, MsgBoxStyle.Critical)
                     RichTextBox1.Text = src
                     linkgetir()
 
@@ -149,10 +152,11 @@ Public Class Form1
     ''' closed so its connection is released.
     ''' </summary>
     Private Function bak(ByVal url2 As String)
-        Dim uri As New System.Uri(url2)
-
-        Dim req As WebRequest = WebRequest.Create(uri)
+        Dim uri As System.Uri
+        Dim req As WebRequest
         Try
+            uri = New System.Uri(url2)
+            req = WebRequest.Create(uri)
             Dim resp As WebResponse = req.GetResponse()
             resp.Close()
             req = Nothing

@@ -59,6 +59,18 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub GetLinksListsNoRowsForAVideoTheSiteLacks()
+        Using form As New Form1()
+            form.Show()
+            ' The player page of a video the site lacks can't be had: no uid, vtag or host to build rows from.
+            form.TextBox1.Text = "http://vk.com/video_ext.php?oid=5&amp;id=9&amp;hash=0"
+            Modals(Sub() form.Button1.PerformClick(), Sub(box) box.Close())
+            Assert.Empty(form.ListBox1.Items)
+            Assert.Empty(form.llist)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DownloadsTheChosenRowsOneAfterAnother()
         Dim target = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
         Using form As New Form1()

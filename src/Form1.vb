@@ -208,6 +208,10 @@ Public Class Form1
             MsgBox("Choose a video first", MsgBoxStyle.Critical)
             Exit Sub
         End If
+        If WC.IsBusy Then
+            MsgBox("Wait for the running download to finish", MsgBoxStyle.Critical)
+            Exit Sub
+        End If
         Dim seio As Integer
 
         ' SelectedIndex is 0-based and llist is 1-based, so the first row (0) maps to
@@ -225,7 +229,13 @@ Public Class Form1
 
         ' Math.Round rounds halves to even: 5,767,168 bytes is 5.5 MB and shows "6 Mb", while
         ' 2.5 MB shows "2 Mb".
-        Dim webRes As WebResponse = webReq.GetResponse()
+        Dim webRes As WebResponse
+        Try
+            webRes = webReq.GetResponse()
+        Catch ex As System.Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
 
         ' returns the size of this file in bytes.
         Dim fileSize As Long = webRes.ContentLength

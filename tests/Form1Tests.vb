@@ -83,6 +83,11 @@ Public Class Form1Tests
                 form.ListBox1.SelectedIndex = row
                 form.ProgressBar1.Value = 0
                 Modals(Sub() form.İndirToolStripMenuItem.PerformClick(), Sub(dialog) Save(form.sd, saved))
+                If row = 0 Then
+                    ' A second Download while this one runs is refused, and this one goes on.
+                    Dim refused = Modals(Sub() form.İndirToolStripMenuItem.PerformClick(), Sub(box) box.Close())
+                    Assert.Equal("Wait for the running download to finish", MessageText(refused.Single()))
+                End If
                 Pump(Function() form.ProgressBar1.Value = 100 AndAlso New FileInfo(saved).Length = expected.Length, 30)
                 Assert.Equal({"6 Mb", "0 Mb"}(row), form.Label4.Text)
                 Assert.Equal(100, form.ProgressBar1.Value)
@@ -93,13 +98,29 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub DownloadWithoutARowAsksForOne()
+    Public Sub DownloadWithoutARowOrFileShowsWhy()
+        Dim file480 = Path.Combine(Site.Folder, "480.mp4")
         Using form As New Form1()
             form.Show()
             form.TextBox1.Text = "http://vk.com/video5_7"
             form.Button1.PerformClick()
             Dim shown = Modals(Sub() form.İndirToolStripMenuItem.PerformClick(), Sub(box) box.Close())
             Assert.Equal("Choose a video first", MessageText(shown.Single()))
+
+            ' The site no longer has the listed 480 variant: its error is shown.
+            form.ListBox1.SelectedIndex = 1
+            File.Move(file480, file480 & ".gone")
+            Try
+                Dim answered = 0
+                shown = Modals(Sub() form.İndirToolStripMenuItem.PerformClick(),
+                               Sub(modal)
+                                   answered += 1
+                                   If answered = 1 Then Save(form.sd, Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())) Else modal.Close()
+                               End Sub)
+                Assert.Contains("(404)", MessageText(shown.Last()))
+            Finally
+                File.Move(file480 & ".gone", file480)
+            End Try
         End Using
     End Sub
 

@@ -36,16 +36,16 @@ Public Class Form1
 
                 ' Captures the text between the first "&" and ";" and removes it with its ";",
                 ' so "a=1&amp;b=2" becomes "a=1&b=2".
-                Dim listA9 As MatchCollection = Regex.Matches(TextBox1.Text, "&(.+?);", RegexOptions.Singleline)
-                Dim veryfull As String = TextBox1.Text.Replace(listA9.Item(0).Groups(1).ToString & ";", "")
+                Dim entities As MatchCollection = Regex.Matches(TextBox1.Text, "&(.+?);", RegexOptions.Singleline)
+                Dim playerLink As String = TextBox1.Text.Replace(entities.Item(0).Groups(1).ToString & ";", "")
 
-                If listA9.Count > 0 Then
+                If entities.Count > 0 Then
                 Else
-                    veryfull = TextBox1.Text
+                    playerLink = TextBox1.Text
 
                 End If
 
-                Dim src As String = New WebClient().DownloadString(veryfull)
+                Dim src As String = New WebClient().DownloadString(playerLink)
                 If src Is Nothing Then MsgBox(Err.Description, MsgBoxStyle.Critical)
                 ' linkgetir parses RichTextBox1, so the page source must be stored here before
                 ' the call.
@@ -55,28 +55,28 @@ Public Class Form1
                 Me.UseWaitCursor = False
                 Exit Sub
             End If
-            Dim src2 As String = New WebClient().DownloadString(TextBox1.Text)
-            If src2 Is Nothing Then MsgBox(Err.Description, MsgBoxStyle.Critical)
-            RichTextBox1.Text = src2
+            Dim pageSource As String = New WebClient().DownloadString(TextBox1.Text)
+            If pageSource Is Nothing Then MsgBox(Err.Description, MsgBoxStyle.Critical)
+            RichTextBox1.Text = pageSource
 
 
             ' Splitting on double quotes turns each quoted attribute value into its own piece.
             ' The loop fetches only the first piece holding an embed link.
-            Dim karo = RichTextBox1.Text.Split(""""c)
+            Dim pieces = RichTextBox1.Text.Split(""""c)
 
 
-            For Each kar As String In karo
+            For Each piece As String In pieces
 
-                If kar.Contains("http://vk.com/video_ext.php?") Then
-                    Dim listA9 As MatchCollection = Regex.Matches(kar, "&(.+?);", RegexOptions.Singleline)
-                    Dim veryfull As String = kar.Replace(listA9.Item(0).Groups(1).ToString & ";", "")
+                If piece.Contains("http://vk.com/video_ext.php?") Then
+                    Dim entities As MatchCollection = Regex.Matches(piece, "&(.+?);", RegexOptions.Singleline)
+                    Dim playerLink As String = piece.Replace(entities.Item(0).Groups(1).ToString & ";", "")
 
-                    If listA9.Count > 0 Then
+                    If entities.Count > 0 Then
                     Else
-                        veryfull = kar
+                        playerLink = piece
                     End If
 
-                    Dim src As String = New WebClient().DownloadString(veryfull)
+                    Dim src As String = New WebClient().DownloadString(playerLink)
                     If src Is Nothing Then MsgBox(Err.Description, MsgBoxStyle.Critical)
                     RichTextBox1.Text = src
                     linkgetir()

@@ -95,11 +95,11 @@ Public Class Form1
         On Error Resume Next
         ' Each pattern stops lazily at the next "&", so a value with no "&" after it is not
         ' found. Only the first match of each is used.
-        Dim listA As MatchCollection = Regex.Matches(RichTextBox1.Text, "uid=(.+?)&", RegexOptions.Singleline)
-        Dim listA2 As MatchCollection = Regex.Matches(RichTextBox1.Text, "vtag=(.+?)&", RegexOptions.Singleline)
-        Dim listA3 As MatchCollection = Regex.Matches(RichTextBox1.Text, "host=(.+?)&", RegexOptions.Singleline)
-        Dim listA4 As MatchCollection = Regex.Matches(RichTextBox1.Text, "title=(.+?)&", RegexOptions.Singleline)
-        Dim listA5 As MatchCollection = Regex.Matches(RichTextBox1.Text, "thumb=(.+?)&", RegexOptions.Singleline)
+        Dim uidMatches As MatchCollection = Regex.Matches(RichTextBox1.Text, "uid=(.+?)&", RegexOptions.Singleline)
+        Dim vtagMatches As MatchCollection = Regex.Matches(RichTextBox1.Text, "vtag=(.+?)&", RegexOptions.Singleline)
+        Dim hostMatches As MatchCollection = Regex.Matches(RichTextBox1.Text, "host=(.+?)&", RegexOptions.Singleline)
+        Dim titleMatches As MatchCollection = Regex.Matches(RichTextBox1.Text, "title=(.+?)&", RegexOptions.Singleline)
+        Dim thumbMatches As MatchCollection = Regex.Matches(RichTextBox1.Text, "thumb=(.+?)&", RegexOptions.Singleline)
 
         Dim link As String
         Dim link2 As String
@@ -107,13 +107,13 @@ Public Class Form1
         Dim link4 As String
 
         ' For host "h/", uid "1" and vtag "ab" this gives "h/u1/videos/ab.240.mp4".
-        link = listA3.Item(0).Groups(1).ToString & "u" & listA.Item(0).Groups(1).ToString & "/videos/" & listA2.Item(0).Groups(1).ToString & ".240.mp4"
-        link2 = listA3.Item(0).Groups(1).ToString & "u" & listA.Item(0).Groups(1).ToString & "/videos/" & listA2.Item(0).Groups(1).ToString & ".360.mp4"
-        link3 = listA3.Item(0).Groups(1).ToString & "u" & listA.Item(0).Groups(1).ToString & "/videos/" & listA2.Item(0).Groups(1).ToString & ".480.mp4"
-        link4 = listA3.Item(0).Groups(1).ToString & "u" & listA.Item(0).Groups(1).ToString & "/videos/" & listA2.Item(0).Groups(1).ToString & ".720.mp4"
+        link = hostMatches.Item(0).Groups(1).ToString & "u" & uidMatches.Item(0).Groups(1).ToString & "/videos/" & vtagMatches.Item(0).Groups(1).ToString & ".240.mp4"
+        link2 = hostMatches.Item(0).Groups(1).ToString & "u" & uidMatches.Item(0).Groups(1).ToString & "/videos/" & vtagMatches.Item(0).Groups(1).ToString & ".360.mp4"
+        link3 = hostMatches.Item(0).Groups(1).ToString & "u" & uidMatches.Item(0).Groups(1).ToString & "/videos/" & vtagMatches.Item(0).Groups(1).ToString & ".480.mp4"
+        link4 = hostMatches.Item(0).Groups(1).ToString & "u" & uidMatches.Item(0).Groups(1).ToString & "/videos/" & vtagMatches.Item(0).Groups(1).ToString & ".720.mp4"
 
-        If listA4.Count > 0 Then
-            vidname = ayir2(listA4.Item(0).Groups(1).ToString, "")
+        If titleMatches.Count > 0 Then
+            vidname = ayir2(titleMatches.Item(0).Groups(1).ToString, "")
             Label3.Text = vidname
         Else
             vidname = "vkvideo"
@@ -122,7 +122,7 @@ Public Class Form1
         ' A variant is listed only if a request to it succeeds. Adding to llist and ListBox1
         ' together keeps their indexes aligned.
         If bak(link) = True Then
-            llist.Add((link).ToString)
+            llist.Add(link)
             ListBox1.Items.Add("240 Px Download")
         End If
 
@@ -141,8 +141,8 @@ Public Class Form1
             llist.Add(link4)
             ListBox1.Items.Add("720 Px Download")
         End If
-        Dim xxy = listA5.Item(0).Groups(1).ToString
-        PictureBox2.BackgroundImage = New Bitmap(New MemoryStream(New WebClient().DownloadData(xxy)))
+        Dim thumbLink = thumbMatches.Item(0).Groups(1).ToString
+        PictureBox2.BackgroundImage = New Bitmap(New MemoryStream(New WebClient().DownloadData(thumbLink)))
 
     End Sub
 

@@ -183,16 +183,15 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Returns the first run of letters, digits and spaces after v2, or Nothing if there is
-    ''' none. With v2 = "", "My Clip%20x" gives "My Clip".
+    ''' Returns the first run of letters, digits and spaces after prefix, or Nothing if there is
+    ''' none. With prefix = "", "My Clip%20x" gives "My Clip".
     ''' </summary>
-    Private Function ayir2(value As String, v2 As String)
+    Private Function ayir2(value As String, prefix As String)
         Dim result As Object
-        Dim strMatch As Match = Regex.Match(value, v2 & "([A-Za-z0-9 ]+)", RegexOptions.IgnoreCase)
+        Dim strMatch As Match = Regex.Match(value, prefix & "([A-Za-z0-9 ]+)", RegexOptions.IgnoreCase)
         If strMatch.Success Then
 
-            Dim strResult As String = strMatch.Groups(1).Value
-            result = strResult
+            result = strMatch.Groups(1).Value
         Else
             Exit Function
         End If
@@ -212,11 +211,11 @@ Public Class Form1
             MsgBox("Wait for the running download to finish", MsgBoxStyle.Critical)
             Exit Sub
         End If
-        Dim seio As Integer
+        Dim linkIndex As Integer
 
         ' SelectedIndex is 0-based and llist is 1-based, so the first row (0) maps to
         ' llist.Item(1).
-        seio = ListBox1.SelectedIndex + 1
+        linkIndex = ListBox1.SelectedIndex + 1
 
         sd.Filter = "Video|*.mp4||"
         sd.FileName = vidname
@@ -225,7 +224,7 @@ Public Class Form1
         Dim strFile As String = sd.FileName
 
 
-        Dim webReq As WebRequest = WebRequest.Create(llist.Item(seio))
+        Dim webReq As WebRequest = WebRequest.Create(llist.Item(linkIndex))
 
         ' Math.Round rounds halves to even: 5,767,168 bytes is 5.5 MB and shows "6 Mb", while
         ' 2.5 MB shows "2 Mb".
@@ -248,7 +247,7 @@ Public Class Form1
         Label4.Text = displaySize.ToString("0", CultureInfo.InvariantCulture) & " Mb"
 
 
-        WC.DownloadFileAsync(New Uri(llist.Item(seio)), strFile)
+        WC.DownloadFileAsync(New Uri(llist.Item(linkIndex)), strFile)
     End Sub
 
     Private Sub AnaSayfaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AnaSayfaToolStripMenuItem.Click
